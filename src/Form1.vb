@@ -33,8 +33,7 @@ Public Class Form1
     MP_ShowInfo.Cursor = Cursors.Hand
 
     'check current registry key value (if it's not there, it has never been set, so most probably enabled by default!)
-    If My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows NT\CurrentVersion\GRE_Initialize", "DisableFontBootCache", 0) = 0 _
-            Or My.Computer.Registry.CurrentUser.GetValue("ZalvavanDiaryV2", "HMode", Microsoft.Win32.RegistryValueOptions.None) = "" Then
+    If My.Computer.Registry.GetValue("HKEY_LOCAL_MACHINE\SOFTWARE\Microsoft\Windows NT\CurrentVersion\GRE_Initialize", "DisableFontBootCache", 0) = 0 Then
       L4.Text = "ENABLED"
       L4.ForeColor = Color.Black
       B1.Text = "    Disable Font Cache"

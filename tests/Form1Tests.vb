@@ -1,7 +1,9 @@
 ''' <summary>
-''' The program's jobs, through Form1 as the program builds it. Every run keeps its registry in a
-''' fresh folder and finds stubs/shutdown first on PATH: both are set here, before this process
-''' first uses the registry, so no test can reach the system's registry or reboot command.
+''' The program's jobs, through Form1 as the program builds it. Every run keeps its registry, HKLM
+''' and HKCU, in a fresh folder and finds stubs/shutdown first on PATH: all are set here, before
+''' this process first uses the registry, so no test can reach the system's or the user's registry
+''' or the reboot command. Mono reads HOME only at its start, so HKCU's folder is set in its
+''' registry's KeyHandler.
 ''' </summary>
 Public Class Form1Tests
 
@@ -16,6 +18,7 @@ Public Class Form1Tests
     If Not File.Exists(Path.Combine(stubs, "shutdown")) Then Throw New FileNotFoundException("stubs/shutdown is missing", stubs)
     Directory.CreateDirectory(RegistryFolder)
     Environment.SetEnvironmentVariable("MONO_REGISTRY_PATH", RegistryFolder)
+    GetType(Registry).Assembly.GetType("Microsoft.Win32.KeyHandler").GetField("user_store", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).SetValue(Nothing, Path.Combine(RunFolder, "user"))
     Environment.SetEnvironmentVariable("SHUTDOWN_STUB_LOG", ShutdownLog)
     Environment.SetEnvironmentVariable("PATH", stubs & Path.PathSeparator & Environment.GetEnvironmentVariable("PATH"))
   End Sub
@@ -63,6 +66,7 @@ Public Class Form1Tests
       AssertStatus(form, "ENABLED", Color.Black, "    Disable Font Cache")
     End Using
     Registry.SetValue(KeyName, ValueName, 1)
+    Registry.CurrentUser.SetValue("ZalvavanDiaryV2", "") 'a user's value that has nothing to do with the cache
     Using form As Form1 = ShowForm1()
       AssertStatus(form, "DISABLED (REQUIRED)", Color.Green, "    Enable Font Cache")
     End Using
