@@ -53,7 +53,7 @@ Public Class Form1
 
   Private Sub B1_Click(sender As Object, e As EventArgs) Handles B1.Click
     'toggle between disabled and enabled state.
-    On Error GoTo L0
+    On Error GoTo ErrorHandler
 
     ' The current state is read from L4's text, so this string must match the one set elsewhere
     ' exactly.
@@ -78,7 +78,7 @@ Public Class Form1
     End If
     ' Without this, the success path would fall through into the error message.
     Exit Sub
-L0:
+ErrorHandler:
     MsgBox("An error occured while trying to update the registry! This may be down to permission or not running the program as administrator!", MsgBoxStyle.Critical, "Program Error")
   End Sub
 
