@@ -72,8 +72,7 @@ Public Class Form1
     End If
 
     'ask reboot
-    Dim ans As String = MsgBox("The registry has been updated as requested. A reboot is now required for this change to become actibe. Do you wish to reboot the PC now?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Reboot Required")
-    If ans = vbYes Then
+    If MsgBox("The registry has been updated as requested. A reboot is now required for this change to become actibe. Do you wish to reboot the PC now?", MsgBoxStyle.YesNo + MsgBoxStyle.Question, "Reboot Required") = vbYes Then
       System.Diagnostics.Process.Start("shutdown", "-r -t 00")
     End If
     ' Without this, the success path would fall through into the error message.
